@@ -6,7 +6,7 @@ Public Class RuningLog
             ' Calls from other threads re-run this method on the control's UI thread.
             If (c.InvokeRequired) Then
                 Dim d = New Deleg_OutputLogsToTheControl(AddressOf OutputLogsToTheControl)
-                c.Invoke(d, New Object() {c, config, Controltype})
+                Return c.Invoke(d, New Object() {c, config, Controltype})
             Else
                 ' Messages whose type is below the shared level are dropped.
                 If Controltype >= level Then
@@ -22,6 +22,7 @@ Public Class RuningLog
                     CurrentRtfRealtime.SelectionColor = config.logstrColor
                     CurrentRtfRealtime.SelectionFont = config.logstrFont
                     CurrentRtfRealtime.DeselectAll()
+                    Return True
                 End If
 
 
