@@ -9,7 +9,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub RowsGetBothGapsLengthAndHex()
+    Public Sub RowsGetBothGapsLengthAndHexAndClicksShowTheirDetails()
         Using form As New Form1()
             form.Show()
             Receive(form, "A", "2026-12-15 10:00:00:000", "hello")
@@ -30,6 +30,17 @@ Public Class Form1Tests
             Assert.Equal("x_y", form.Grid1.Cell(2, 7).Text)
             Assert.Equal(3, form.Grid1.ActiveCell.Row)
 
+            ' Clicking a cell shows its row, column and text; the header row is ignored.
+            Dim click As MethodInfo = GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance)
+            form.Grid1.Cell(2, 7).SetFocus()
+            click.Invoke(form.Grid1, {EventArgs.Empty})
+            Assert.Equal("RowID:2", form.Xlabel.Text)
+            Assert.Equal("ColumnName:TEXT", form.Ylabel.Text)
+            Assert.Equal("x_y", form.TextBox2.Text)
+            form.Grid1.Cell(0, 5).SetFocus()
+            click.Invoke(form.Grid1, {EventArgs.Empty})
+            Assert.Equal("ColumnName:TEXT", form.Ylabel.Text)
+
             form.ToolStripButton3.PerformClick()
             Assert.Equal(1, form.Grid1.Rows)
             Assert.Equal("HEX", form.Grid1.Cell(0, 8).Text)
@@ -49,26 +60,6 @@ Public Class Form1Tests
             Assert.True(form.Grid1.Column(4).Visible)
             form.CheckBox4.Checked = False
             Assert.True(form.Grid1.Column(3).Visible)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub ClickingACellShowsItsDetailsButNotOnTheHeader()
-        Using form As New Form1()
-            form.Show()
-            Receive(form, "A", "2026-12-15 10:00:00:000", "hello")
-            Receive(form, "B", "2026-12-15 10:00:00:100", "x_y")
-            Dim click As MethodInfo = GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance)
-
-            form.Grid1.Cell(2, 7).SetFocus()
-            click.Invoke(form.Grid1, {EventArgs.Empty})
-            Assert.Equal("RowID:2", form.Xlabel.Text)
-            Assert.Equal("ColumnName:TEXT", form.Ylabel.Text)
-            Assert.Equal("x_y", form.TextBox2.Text)
-
-            form.Grid1.Cell(0, 5).SetFocus()
-            click.Invoke(form.Grid1, {EventArgs.Empty})
-            Assert.Equal("ColumnName:TEXT", form.Ylabel.Text)
         End Using
     End Sub
 
