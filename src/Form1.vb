@@ -59,7 +59,11 @@ Public Class Form1
     Private Sub ThreadFun()
         While (True)
             If (G_msgqueue.Count > 0) Then
-                Dim msg As (String, Color, String) = G_msgqueue.Dequeue()
+                Dim msg As (String, Color, String)
+                ' The nodes enqueue under this lock from their own threads.
+                SyncLock G_msgqueue
+                    msg = G_msgqueue.Dequeue()
+                End SyncLock
                 AddMsgToGrid(msg)
             End If
             System.Threading.Thread.Sleep(10)
@@ -109,19 +113,20 @@ Public Class Form1
             Dim PreviousIntervalTime As Integer
             Dim LastIntervalTime As Integer
 
-            If IsNothing(PreviousTime) Then
+            ' No earlier row to measure from leaves the default Date, and the gap is 0.
+            If PreviousTime = Nothing Then
                 PreviousIntervalTime = 0
             Else
                 ' Assigning the Double to Integer throws when the milliseconds exceed the Integer
-                ' range, for example when measured from an unparsed time. In that case 65535 is
-                ' stored instead.
+                ' range, for example when this message's time did not parse. In that case 65535
+                ' is stored instead.
                 Try
                     PreviousIntervalTime = (messagetime - PreviousTime).TotalMilliseconds
                 Catch ex As Exception
                     PreviousIntervalTime = 65535
                 End Try
             End If
-            If IsNothing(LastTime) Then
+            If LastTime = Nothing Then
                 LastIntervalTime = 0
             Else
                 Try
