@@ -60,7 +60,7 @@ Partial Class SetingSerialPort
         '
         Me.boot1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.boot1.FormattingEnabled = True
-        Me.boot1.Items.AddRange(New Object() {"1200", "2400", "4800", "9600", "19200", "38400", "57600", "115200", "256000", "512000", "9216000", "1000000"})
+        Me.boot1.Items.AddRange(New Object() {"1200", "2400", "4800", "9600", "19200", "38400", "57600", "115200", "256000", "512000", "921600", "1000000"})
         Me.boot1.Location = New System.Drawing.Point(233, 23)
         Me.boot1.Name = "boot1"
         Me.boot1.Size = New System.Drawing.Size(121, 20)
@@ -131,7 +131,7 @@ Partial Class SetingSerialPort
         '
         Me.boot2.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.boot2.FormattingEnabled = True
-        Me.boot2.Items.AddRange(New Object() {"1200", "2400", "4800", "9600", "19200", "38400", "57600", "115200", "256000", "512000", "9216000", "1000000"})
+        Me.boot2.Items.AddRange(New Object() {"1200", "2400", "4800", "9600", "19200", "38400", "57600", "115200", "256000", "512000", "921600", "1000000"})
         Me.boot2.Location = New System.Drawing.Point(233, 65)
         Me.boot2.Name = "boot2"
         Me.boot2.Size = New System.Drawing.Size(121, 20)
@@ -182,7 +182,7 @@ Partial Class SetingSerialPort
         '
         Me.boot3.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.boot3.FormattingEnabled = True
-        Me.boot3.Items.AddRange(New Object() {"1200", "2400", "4800", "9600", "19200", "38400", "57600", "115200", "256000", "512000", "9216000", "1000000"})
+        Me.boot3.Items.AddRange(New Object() {"1200", "2400", "4800", "9600", "19200", "38400", "57600", "115200", "256000", "512000", "921600", "1000000"})
         Me.boot3.Location = New System.Drawing.Point(233, 107)
         Me.boot3.Name = "boot3"
         Me.boot3.Size = New System.Drawing.Size(121, 20)
@@ -233,7 +233,7 @@ Partial Class SetingSerialPort
         '
         Me.boot4.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.boot4.FormattingEnabled = True
-        Me.boot4.Items.AddRange(New Object() {"1200", "2400", "4800", "9600", "19200", "38400", "57600", "115200", "256000", "512000", "9216000", "1000000"})
+        Me.boot4.Items.AddRange(New Object() {"1200", "2400", "4800", "9600", "19200", "38400", "57600", "115200", "256000", "512000", "921600", "1000000"})
         Me.boot4.Location = New System.Drawing.Point(233, 149)
         Me.boot4.Name = "boot4"
         Me.boot4.Size = New System.Drawing.Size(121, 20)

@@ -7,7 +7,8 @@ Public Class SetingSerialPort
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click, Button3.Click, Button2.Click, Button1.Click
         Dim sndr As Button = DirectCast(sender, Button)
         Dim clorrdialog = New ColorDialog
-        clorrdialog.ShowDialog()
+        ' Cancel leaves the row's colour as it was.
+        If clorrdialog.ShowDialog() <> DialogResult.OK Then Exit Sub
         ' The designer sets each Tag to "1" to "4", matching the text box in the same row.
         Select Case sndr.Tag
             Case "1"
@@ -23,10 +24,10 @@ Public Class SetingSerialPort
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
 
-        ' Cleared first because Add throws on a duplicate key, and Save can be clicked again after
-        ' a failed check. If a later channel fails, only the channels before it remain and the
-        ' form stays open.
-        G_Dictionary.Clear()
+        ' A new dictionary each time because Add throws on a duplicate key, and Save can be clicked
+        ' again after a failed check. If a later channel fails, only the channels before it are in
+        ' it and the form stays open; the caller's dictionary is left as it was.
+        G_Dictionary = New Dictionary(Of String, (Boolean, String, Integer, String, System.Drawing.Color))
         ' Every channel must have a port, baud rate and name, even when its check box is
         ' unchecked.
         If String.IsNullOrEmpty(Me.port1.Text) Then
