@@ -32,8 +32,8 @@ Public Class publicMode
     Public Shared Function StringToHex2(ByVal str As String) As String
         Dim hex As String = ""
         Dim iValue As String = ""
-        For i As Integer = 0 To str.Length - 1 Step 2
-            iValue = str.Substring(i, 1)
+        For i As Integer = 0 To str.Length - 1
+            iValue = Asc(str.Substring(i, 1)).ToString("X")
             If iValue.Length = 1 Then
                 iValue = "0" + iValue
             End If

@@ -3,6 +3,7 @@ Public Class PublicModeTests
     Public Sub TextGoesToBytesAndHex()
         Assert.Equal(New Byte() {&H41, &H42, &HD, &HA}, publicMode.StringToByte("AB" & vbCrLf))
         Assert.Equal("41420D0A", publicMode.StringToHexString("AB" & vbCrLf))
+        Assert.Equal("41420D0A", publicMode.StringToHex2("AB" & vbCrLf))
         Assert.Equal("AB" & vbCrLf, publicMode.ByteToString(New Byte() {&H41, &H42, &HD, &HA}))
     End Sub
 
