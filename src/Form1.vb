@@ -8,7 +8,7 @@ Imports System.Threading.Thread
 
 Public Class Form1
     '在工作线程中调用主线程方法
-    Delegate Sub Deleg_ThreadFun(msg As ValueTuple(Of String, Color, String))
+    Delegate Sub Deleg_AddMsgToGrid(msg As ValueTuple(Of String, Color, String))
     ''设置文件字典
     Public G_Dictionary As Dictionary(Of String, ValueTuple(Of Boolean, String, Integer, String, Color))
     Public G_SerialPortli As Dictionary(Of String, CommuniNode)
@@ -76,24 +76,20 @@ Public Class Form1
         ' Messages arrive on the worker thread. Invoke runs this method on the UI thread and
         ' blocks the worker until the row is added.
         If Me.Grid1.InvokeRequired Then
-            Dim d As Deleg_ThreadFun = AddressOf AddMsgToGrid
+            Dim d As Deleg_AddMsgToGrid = AddressOf AddMsgToGrid
             Me.Grid1.Invoke(d, msg)   '产生线程的方法，并把参数传递过去
         Else
             '插到表格中
             Dim PreviousTime As Date
             Dim LastTime As Date
-            Dim PreviousTimetxt As String
-            Dim LastTimetxt As String
             '时间取上一行的时间
             For i As Integer = Me.Grid1.Rows - 1 To 1 Step -1
                 '第一行数据，取最后一行的时间
                 If i = Me.Grid1.Rows - 1 Then
-                    LastTimetxt = Me.Grid1.Cell(i, 2).Text
-                    Date.TryParseExact(LastTimetxt, "yyyy-MM-dd HH:mm:ss:fff", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, LastTime)
+                    Date.TryParseExact(Me.Grid1.Cell(i, 2).Text, "yyyy-MM-dd HH:mm:ss:fff", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, LastTime)
                 End If
                 If msg.Item1.Equals(Me.Grid1.Cell(i, 5).Text) Then
-                    PreviousTimetxt = Me.Grid1.Cell(i, 2).Text
-                    Date.TryParseExact(PreviousTimetxt, "yyyy-MM-dd HH:mm:ss:fff", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, PreviousTime)
+                    Date.TryParseExact(Me.Grid1.Cell(i, 2).Text, "yyyy-MM-dd HH:mm:ss:fff", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, PreviousTime)
                     Exit For
                 End If
             Next
@@ -101,9 +97,7 @@ Public Class Form1
             ' Item3 is the time text, an underscore, then the payload. For a payload "AB_C", only
             ' the text before the first underscore is the time, so column 7 gets "AB_C" and column
             ' 6 gets 4.
-            Dim s() As String = msg.Item3.Split("_")
-
-            Dim timetxt As String = s(0)
+            Dim timetxt As String = msg.Item3.Split("_")(0)
 
             Dim messagetime As Date
             ' The format must match the text the nodes write exactly, including the colon before
@@ -366,10 +360,10 @@ Public Class Form1
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     Private Sub CheckBox3_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox3.CheckedChanged, CheckBox6.CheckedChanged, CheckBox5.CheckedChanged, CheckBox4.CheckedChanged, CheckBox9.CheckedChanged, CheckBox8.CheckedChanged, CheckBox7.CheckedChanged
-        Dim temp = CType(sender, CheckBox)
+        Dim box = CType(sender, CheckBox)
         ' Tag holds the grid column index, 2 to 8, set in the designer.
-        Dim i As Integer = CType(temp.Tag, Integer)
-        If temp.Checked Then
+        Dim i As Integer = CType(box.Tag, Integer)
+        If box.Checked Then
             Grid1.Column(i).Visible = False
         Else
             Grid1.Column(i).Visible = True
