@@ -5,20 +5,19 @@ Public Class SetingSerialPort
     ''' </summary>
     Public G_Dictionary As Dictionary(Of String, (Boolean, String, Integer, String, System.Drawing.Color))   'Item1是选中状态,Item2是串口号 ,Item3是波特率,Item4是串口名称,Item5是颜色
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click, Button3.Click, Button2.Click, Button1.Click
-        Dim sndr As Button = DirectCast(sender, Button)
-        Dim clorrdialog = New ColorDialog
+        Dim dialog = New ColorDialog
         ' Cancel leaves the row's colour as it was.
-        If clorrdialog.ShowDialog() <> DialogResult.OK Then Exit Sub
+        If dialog.ShowDialog() <> DialogResult.OK Then Exit Sub
         ' The designer sets each Tag to "1" to "4", matching the text box in the same row.
-        Select Case sndr.Tag
+        Select Case DirectCast(sender, Button).Tag
             Case "1"
-                Me.TextBox1.ForeColor = clorrdialog.Color
+                Me.TextBox1.ForeColor = dialog.Color
             Case "2"
-                Me.TextBox2.ForeColor = clorrdialog.Color
+                Me.TextBox2.ForeColor = dialog.Color
             Case "3"
-                Me.TextBox3.ForeColor = clorrdialog.Color
+                Me.TextBox3.ForeColor = dialog.Color
             Case "4"
-                Me.TextBox4.ForeColor = clorrdialog.Color
+                Me.TextBox4.ForeColor = dialog.Color
         End Select
     End Sub
 
@@ -120,52 +119,52 @@ Public Class SetingSerialPort
             Exit Sub
         End If
         ' Keys other than "1" to "4" are ignored.
-        For Each valuetuple In G_Dictionary
-            Select Case valuetuple.Key
+        For Each item In G_Dictionary
+            Select Case item.Key
                 Case "1"
-                    CheckBox1.Checked = valuetuple.Value.Item1
+                    CheckBox1.Checked = item.Value.Item1
                     ' A saved port that is no longer present falls back to the first port found,
                     ' or stays empty if there are none.
-                    If port1.Items.Contains(valuetuple.Value.Item2) Then
-                        port1.Text = valuetuple.Value.Item2
+                    If port1.Items.Contains(item.Value.Item2) Then
+                        port1.Text = item.Value.Item2
                     ElseIf com.Length > 0 Then
                         port1.SelectedIndex = 0
                     End If
                     ' The Integer is converted to text so the matching baud rate entry can be
                     ' selected.
-                    boot1.Text = valuetuple.Value.Item3
-                    TextBox1.Text = valuetuple.Value.Item4
-                    TextBox1.ForeColor = valuetuple.Value.Item5
+                    boot1.Text = item.Value.Item3
+                    TextBox1.Text = item.Value.Item4
+                    TextBox1.ForeColor = item.Value.Item5
                 Case "2"
-                    CheckBox2.Checked = valuetuple.Value.Item1
-                    If port2.Items.Contains(valuetuple.Value.Item2) Then
-                        port2.Text = valuetuple.Value.Item2
+                    CheckBox2.Checked = item.Value.Item1
+                    If port2.Items.Contains(item.Value.Item2) Then
+                        port2.Text = item.Value.Item2
                     ElseIf com.Length > 0 Then
                         port2.SelectedIndex = 0
                     End If
-                    boot2.Text = valuetuple.Value.Item3
-                    TextBox2.Text = valuetuple.Value.Item4
-                    TextBox2.ForeColor = valuetuple.Value.Item5
+                    boot2.Text = item.Value.Item3
+                    TextBox2.Text = item.Value.Item4
+                    TextBox2.ForeColor = item.Value.Item5
                 Case "3"
-                    CheckBox3.Checked = valuetuple.Value.Item1
-                    If port3.Items.Contains(valuetuple.Value.Item2) Then
-                        port3.Text = valuetuple.Value.Item2
+                    CheckBox3.Checked = item.Value.Item1
+                    If port3.Items.Contains(item.Value.Item2) Then
+                        port3.Text = item.Value.Item2
                     ElseIf com.Length > 0 Then
                         port3.SelectedIndex = 0
                     End If
-                    boot3.Text = valuetuple.Value.Item3
-                    TextBox3.Text = valuetuple.Value.Item4
-                    TextBox3.ForeColor = valuetuple.Value.Item5
+                    boot3.Text = item.Value.Item3
+                    TextBox3.Text = item.Value.Item4
+                    TextBox3.ForeColor = item.Value.Item5
                 Case "4"
-                    CheckBox4.Checked = valuetuple.Value.Item1
-                    If port4.Items.Contains(valuetuple.Value.Item2) Then
-                        port4.Text = valuetuple.Value.Item2
+                    CheckBox4.Checked = item.Value.Item1
+                    If port4.Items.Contains(item.Value.Item2) Then
+                        port4.Text = item.Value.Item2
                     ElseIf com.Length > 0 Then
                         port4.SelectedIndex = 0
                     End If
-                    boot4.Text = valuetuple.Value.Item3
-                    TextBox4.Text = valuetuple.Value.Item4
-                    TextBox4.ForeColor = valuetuple.Value.Item5
+                    boot4.Text = item.Value.Item3
+                    TextBox4.Text = item.Value.Item4
+                    TextBox4.ForeColor = item.Value.Item5
 
             End Select
         Next
