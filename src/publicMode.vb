@@ -4,9 +4,8 @@ Public Class publicMode
         ' settings.
         Return System.Text.Encoding.Default.GetBytes(str)
     End Function
-    Public Shared Function StringToHexString(ByVal b As String) As String
-        Dim t = StringToByte(b)
-        Return ByteToHex(t)
+    Public Shared Function StringToHexString(ByVal str As String) As String
+        Return ByteToHex(StringToByte(str))
     End Function
     Public Shared Function ByteToString(ByVal b As Byte()) As String
         Return System.Text.Encoding.Default.GetString(b)
